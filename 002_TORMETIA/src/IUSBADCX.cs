@@ -144,5 +144,11 @@ namespace TORMETIA
         void ADC_EnableChannel([In] int ChannelNo);
         [DispId(250)]
         void ADC_DisableChannel([In] int ChannelNo);
+        [DispId(244)]
+        int ADC_DeviceNo { [DispId(244)] get; [DispId(244)] set; }
+        [DispId(0xf5)]
+        TxI2C_Speed I2C_Speed { [DispId(0xf5)] get; [DispId(0xf5)] set; }
+        [DispId(246)]
+        int ADC_CH0 { [DispId(246)] get; }
     }
 }

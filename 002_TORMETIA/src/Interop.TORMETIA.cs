@@ -231,5 +231,43 @@ namespace TORMETIA {
         [System.Runtime.InteropServices.DispIdAttribute(250)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         public virtual extern void ADC_DisableChannel([System.Runtime.InteropServices.In()] int ChannelNo);
+
+        [System.Runtime.InteropServices.DispIdAttribute(244)]
+        public virtual extern int ADC_DeviceNo {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [System.Runtime.InteropServices.DispIdAttribute(244)]
+            get;
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [System.Runtime.InteropServices.DispIdAttribute(244)]
+            set;
+        }
+
+        [System.Runtime.InteropServices.DispIdAttribute(245)]
+        public virtual extern TxI2C_Speed I2C_Speed {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [System.Runtime.InteropServices.DispIdAttribute(245)]
+            get;
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [System.Runtime.InteropServices.DispIdAttribute(245)]
+            set;
+        }
+
+        [System.Runtime.InteropServices.DispIdAttribute(246)]
+        public virtual extern int ADC_CH0 {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [System.Runtime.InteropServices.DispIdAttribute(246)]
+            get;
+        }
+    }
+
+    [System.Runtime.InteropServices.ComImportAttribute()]
+    [System.Runtime.InteropServices.GuidAttribute("48DDF05A-5FDB-4801-BBCE-78FD3E48C353")]
+    [System.Runtime.InteropServices.CoClassAttribute(typeof(USBADCXClass))]
+    public interface USBADCX : IUSBADCX, IUSBADCXEvents_Event {
+    }
+
+    [System.Runtime.InteropServices.ComVisibleAttribute(false)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden)]
+    public interface IUSBADCXEvents_Event {
     }
 }
