@@ -73,11 +73,11 @@ namespace TORMETIA
             }
         }
 
-        public void OnKeyPress(ref short a)
+        public void OnKeyPress(ref short Key)
         {
             if (this.m_OnKeyPressDelegate != null)
             {
-                this.m_OnKeyPressDelegate(ref a);
+                this.m_OnKeyPressDelegate(ref Key);
             }
         }
 
@@ -114,7 +114,7 @@ namespace TORMETIA
         }
     }
 
-    [ComImport, Guid("48DDF05A-5FDB-4801-BBCE-78FD3E48C353"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("48DDF05A-5FDB-4801-BBCE-78FD3E48C353"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IUSBADCX
     {
         [DispId(-512)]
@@ -124,30 +124,30 @@ namespace TORMETIA
         void let_Font([In, MarshalAs(UnmanagedType.Interface), ComAliasName("stdole.IFontDisp")] stdole.IFontDisp Value);
         [DispId(-512)]
         void set_Font([In, MarshalAs(UnmanagedType.Interface), ComAliasName("stdole.IFontDisp")] ref stdole.IFontDisp Value);
-        [DispId(0xed)]
+        [DispId(237)]
         void I2C_Stream([In, MarshalAs(UnmanagedType.Struct)] object WriteData, [In] int ReadLen, [In, Out, MarshalAs(UnmanagedType.Struct)] ref object ReadData);
         [DispId(238)]
         void I2C_Write([In] int Slave, [In] int Reg, [In] int Data);
-        [DispId(0xef)]
+        [DispId(239)]
         void I2C_Read([In] int Slave, [In] int Reg, [In, Out, MarshalAs(UnmanagedType.Struct)] ref object Data);
         [DispId(240)]
         void I2C_ReadEEPROM([In] TxI2C_Epromtype Eprom, [In] int Addr, [In] int Len, [In, Out, MarshalAs(UnmanagedType.Struct)] ref object Data);
-        [DispId(0xf1)]
+        [DispId(241)]
         void I2C_WriteEEPROM([In] TxI2C_Epromtype Eprom, [In] int Addr, [In, MarshalAs(UnmanagedType.Struct)] object Data);
         [DispId(242)]
         void I2C_ReadEEPROMbyte([In] TxI2C_Epromtype Eprom, [In] int Addr, [In, Out] ref int Data);
-        [DispId(0xf3)]
+        [DispId(243)]
         void HexToValue([In, MarshalAs(UnmanagedType.Struct)] object Hex, [In, Out] ref int Value);
-        [DispId(0xf8)]
+        [DispId(248)]
         void ADC_ChannelEnabled([In] int ChannelNo, [In, Out] ref int Enabled);
-        [DispId(0xf9)]
+        [DispId(249)]
         void ADC_EnableChannel([In] int ChannelNo);
         [DispId(250)]
         void ADC_DisableChannel([In] int ChannelNo);
         [DispId(244)]
         int ADC_DeviceNo { [DispId(244)] get; [DispId(244)] set; }
-        [DispId(0xf5)]
-        TxI2C_Speed I2C_Speed { [DispId(0xf5)] get; [DispId(0xf5)] set; }
+        [DispId(245)]
+        TxI2C_Speed I2C_Speed { [DispId(245)] get; [DispId(245)] set; }
         [DispId(246)]
         int ADC_CH0 { [DispId(246)] get; }
     }
