@@ -45,7 +45,7 @@ Public Class Form1
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         Dim Data As Object = ""
 
-        AxUSBADCX1.I2C_ReadEEPROM(1, 0, 7, Data)
+        AxUSBADCX1.I2C_ReadEEPROM(TORMETIA.TxI2C_Epromtype.eprom24C02, 0, 7, Data)
         Label4.Text = Data
     End Sub
 
@@ -56,7 +56,7 @@ Public Class Form1
         For i As Integer = 1 To Len(Txt)
             HexStr = HexStr & Hex(Asc(Mid(Txt, i, 1))) & " "
         Next
-        AxUSBADCX1.I2C_WriteEEPROM(1, 0, HexStr)
+        AxUSBADCX1.I2C_WriteEEPROM(TORMETIA.TxI2C_Epromtype.eprom24C02, 0, HexStr)
     End Sub
 
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
@@ -129,11 +129,11 @@ Public Class Form1
         DataLo = Mid(Result, 4, 2)
         AxUSBADCX1.HexToValue(DataHi, Data)
         AxUSBADCX1.HexToValue(DataLo, Value)
-        Dim Voltage As Single
+        Dim Temperature As Single
         ' The high byte is whole degrees and the low byte is 1/256 steps; for example, 19 80 gives
         ' 25.50.
-        Voltage = Data + Value / 256
-        Label6.Text = Format(Voltage, "0.00").ToString + "°C" + " " + Result + "hex"
+        Temperature = Data + Value / 256
+        Label6.Text = Format(Temperature, "0.00") + "°C" + " " + Result + "hex"
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
